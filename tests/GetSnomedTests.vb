@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports melralin.solutions.chirowrite.CWGlobals
 
 Public Class GetSnomedTests
-    Private Shared Function Find(ByVal form As Form, ByVal name As String) As Control
+    Friend Shared Function Find(ByVal form As Form, ByVal name As String) As Control
         Return form.Controls.Find(name, True)(0)
     End Function
 
