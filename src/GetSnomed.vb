@@ -27,13 +27,10 @@ Public Class GetSnomed
 
     Private Sub pbSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbSearch.Click
         Dim row As C1.Win.C1FlexGrid.Row
-        Dim sFilter As String = ""
-        Dim nRowCounter As Integer = 1
 
         Dim drSnomed As SqlDataReader
 
         Dim sSql2 As String
-        Dim nSNOMED As Long
         Dim sqlParams As New List(Of SqlParameter)
 
         '' get rid of data in flexgrid
